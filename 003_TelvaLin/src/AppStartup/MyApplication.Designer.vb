@@ -1,0 +1,6 @@
+Namespace AppStartup
+
+    Partial Friend Class MyApplication
+        Inherits Global.Microsoft.VisualBasic.ApplicationServices.ApplicationBase
+    End Class
+End Namespace
