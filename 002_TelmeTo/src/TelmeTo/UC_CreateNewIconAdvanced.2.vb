@@ -15,7 +15,7 @@ Partial Public Class UC_CreateNewIconAdvanced
 
     Private _lastTick As Long
 
-    Private Sub RefreshPreview(sender As Object, e As EventArgs)
+    Private Sub RefreshPreview(sender As Object, e As EventArgs) Handles txtImagePath.EditValueChanged, txtCustomImage.EditValueChanged
         Try
             If chkFolderTemplate.Checked = False And chkCustom.Checked = False Then pbImagePreView.Image = Nothing
 
@@ -410,7 +410,7 @@ Partial Public Class UC_CreateNewIconAdvanced
         Dim draw As New GraphicsPath(FillMode.Winding)
         ' The font family comes from the Font in txtFont.Tag, but the size is read from txtSize,
         ' so the two can differ.
-        draw.AddString(txtText.Text, New FontFamily(CType(txtFont.Tag, Font).Name), CType(txtFont.Tag, Font).Style, txtSize.Text, New Point(0, 0), StringFormat.GenericDefault)
+        draw.AddString(txtText.Text, New FontFamily(CType(txtFont.Tag, Font).Name), CType(txtFont.Tag, Font).Style, CSng(txtSize.Text), New Point(0, 0), StringFormat.GenericDefault)
 
         Dim rotation As New Matrix()
         ' _lastTick keeps adding the angle, so each call rotates further than the one before,
@@ -436,12 +436,12 @@ Partial Public Class UC_CreateNewIconAdvanced
         Return ImageFromData(dt.Rows(0)(ResourceStrings.GetString(46954)))
     End Function
 
-    Private Sub OnSettingsChanged(sender As Object, e As EventArgs)
+    Private Sub OnSettingsChanged(sender As Object, e As EventArgs) Handles txtText.EditValueChanged, txtAngle.EditValueChanged, txtLeft.EditValueChanged, txtTop.EditValueChanged, cbFlip.SelectedIndexChanged, cbFlipImage.SelectedIndexChanged, cbFlipFore.SelectedIndexChanged, chkStretch.CheckedChanged
         RefreshPreview(Nothing, Nothing)
 
     End Sub
 
-    Private Sub OnFolderTemplateChanged(sender As Object, e As EventArgs)
+    Private Sub OnFolderTemplateChanged(sender As Object, e As EventArgs) Handles chkFolderTemplate.CheckedChanged, chkCustom.CheckedChanged
         RefreshPreview(chkFolderTemplate, New EventArgs)
 
     End Sub
@@ -457,12 +457,12 @@ Partial Public Class UC_CreateNewIconAdvanced
         End Try
 
     End Sub
-    Private Sub OnLayoutChanged(sender As Object, e As EventArgs)
+    Private Sub OnLayoutChanged(sender As Object, e As EventArgs) Handles cbLocation.SelectedIndexChanged
         RefreshPreview(chkFolderTemplate, New EventArgs)
 
     End Sub
 
-    Private Sub OnTextColorClick(sender As Object, e As MouseEventArgs)
+    Private Sub OnTextColorClick(sender As Object, e As MouseEventArgs) Handles txtColor.MouseClick
         Dim Cd As New ColorDialog
         Cd.AnyColor = True
         If Cd.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -490,7 +490,7 @@ Partial Public Class UC_CreateNewIconAdvanced
 
     End Sub
 
-    Private Sub UpdateTextControls(sender As Object, e As EventArgs)
+    Private Sub UpdateTextControls(sender As Object, e As EventArgs) Handles chkText.CheckedChanged
         txtFont.Enabled = chkText.Checked
         txtText.Enabled = chkText.Checked
         txtColor.Enabled = chkText.Checked
@@ -503,12 +503,12 @@ Partial Public Class UC_CreateNewIconAdvanced
 
     End Sub
 
-    Private Sub OnTemplateSelectionChanged(sender As Object, e As EventArgs)
+    Private Sub OnTemplateSelectionChanged(sender As Object, e As EventArgs) Handles cbTemplate.SelectedIndexChanged
         RefreshPreview(Nothing, Nothing)
 
     End Sub
 
-    Private Sub UpdateImageControls(sender As Object, e As EventArgs)
+    Private Sub UpdateImageControls(sender As Object, e As EventArgs) Handles chkImage.CheckedChanged
         ' Unchecking the picture option clears the path, which makes RefreshPreview also uncheck
         ' stretch.
         If chkImage.Checked = False Then txtImagePath.Text = ""
@@ -522,6 +522,7 @@ Partial Public Class UC_CreateNewIconAdvanced
 
     Public Property SelectedIcon As Byte()
         Get
+            If chkAddToDb.Checked Then AddToIconDatabase()
             Return _iconData
         End Get
         Set(value As Byte())
