@@ -1,4 +1,4 @@
-Namespace AppStartup
+Namespace My
 
     Partial Friend Class MyApplication
         Inherits Global.Microsoft.VisualBasic.ApplicationServices.ApplicationBase

@@ -292,6 +292,7 @@ System.ComponentModel.Description("Image Size 326;118")> _
         ' thrown away.
         _GetLicenseState()
         Dim infoForm As New LicenseInfo
+        _frmMain = infoForm.ActivationForm
         infoForm.ShowDialog()
     End Sub
     Sub ShowAbout()
