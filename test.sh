@@ -5,7 +5,7 @@ cd "$(dirname "$0")"
 dotnet build -nologo -v q 003_TelvaLin/example/Example.vbproj || exit 1
 dotnet build -nologo -v q tests/Tests.vbproj || exit 1
 export MONO_IOMAP=all
-xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Tests.dll -parallel none "$@" | tee tests/bin/results.txt
+xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Tests.dll -parallel none -noshadow "$@" | tee tests/bin/results.txt
 rc=${PIPESTATUS[0]}
 summary=$(grep -E 'Total: [0-9]+' tests/bin/results.txt | tail -n 1)
 total=$(echo "$summary" | sed -E 's/.*Total: ([0-9]+).*/\1/')

@@ -239,7 +239,7 @@ Public Module ChangeIcon
                 Dim _FolderIniFile As String = TheAdd & "\" & "desktop.ini" ' Save it To "TheAdd + desktop.ini"
                 Dim _Res As String
 
-                Dim sb As Text.StringBuilder = New Text.StringBuilder
+                Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder
 
                 ' Any OS name without "Win" gets the FileFolderShellIcon key instead of
                 ' IconResource.
@@ -283,18 +283,18 @@ Public Module ChangeIcon
                 FileIO.FileSystem.CopyFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & "desktop.ini", mduCodes.Settings.TempDirectory & "\" & "desktop.ini") 'STEP = 1: COPY DESKTOP
                 FileIO.FileSystem.CopyFile(_SelectedIconPath, _SavedToTemp) ' STEP = 2: copy Real icon to Temp
                 FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = IO.FileAttributes.Normal
-                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
-                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.System
+                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
+                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes Or FileAttributes.System
                 FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & TheRes & ".ico").Attributes = FileAttributes.Hidden
                 Thread.Sleep(300)
                 ' The second round repeats the first against the same paths. This call clears the
-                ' first copy's desktop.ini so the copy does not throw.
+                ' first copy's desktop.ini; the first copy's icon stays, so that copy overwrites.
                 RemoveFolderIcon(mduCodes.Settings.TempDirectory)
                 FileIO.FileSystem.CopyFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & "desktop.ini", mduCodes.Settings.TempDirectory & "\" & "desktop.ini")
-                FileIO.FileSystem.CopyFile(_SelectedIconPath, _SavedToTemp)
+                FileIO.FileSystem.CopyFile(_SelectedIconPath, _SavedToTemp, True)
                 FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = IO.FileAttributes.Normal
-                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
-                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.System
+                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
+                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes Or FileAttributes.System
                 FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & TheRes & ".ico").Attributes = FileAttributes.Hidden
                 ' P is started twice with the same StartInfo; each Start launches a new process.
                 Dim P As New Process()
@@ -353,7 +353,7 @@ Public Module ChangeIcon
                 Dim _FolderIniFile As String = TheAdd & "\" & "desktop.ini" ' Save it To "TheAdd + desktop.ini"
                 Dim _Res As String
 
-                Dim sb As Text.StringBuilder = New Text.StringBuilder
+                Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder
 
                 If My.Computer.Info.OSFullName.Contains("Win") Then
                     _Res = "[.ShellClassInfo]"
@@ -390,16 +390,16 @@ Public Module ChangeIcon
                 FileIO.FileSystem.CopyFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & "desktop.ini", mduCodes.Settings.TempDirectory & "\" & "desktop.ini") 'STEP = 1: COPY DESKTOP
                 FileIO.FileSystem.CopyFile(_SelectedIconPath, _SavedToTemp) ' STEP = 2: copy Real icon to Temp
                 FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = IO.FileAttributes.Normal
-                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
-                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.System
+                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
+                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes Or FileAttributes.System
                 FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & TheRes & ".ico").Attributes = FileAttributes.Hidden
 
                 RemoveFolderIcon(mduCodes.Settings.TempDirectory)
                 FileIO.FileSystem.CopyFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & "desktop.ini", mduCodes.Settings.TempDirectory & "\" & "desktop.ini")
-                FileIO.FileSystem.CopyFile(_SelectedIconPath, _SavedToTemp)
+                FileIO.FileSystem.CopyFile(_SelectedIconPath, _SavedToTemp, True)
                 FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = IO.FileAttributes.Normal
-                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
-                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.System
+                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
+                FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & "desktop.ini").Attributes Or FileAttributes.System
                 FileIO.FileSystem.GetFileInfo(mduCodes.Settings.TempDirectory & "\" & TheRes & ".ico").Attributes = FileAttributes.Hidden
                 Dim P As New Process()
                 P.StartInfo.FileName = My.Application.Info.DirectoryPath & "\" & "RunBoo.exe"

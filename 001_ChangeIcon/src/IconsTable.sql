@@ -1,0 +1,1 @@
+CREATE TABLE IconsTable (RowNumber INTEGER PRIMARY KEY, Icon BLOB);
