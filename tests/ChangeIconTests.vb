@@ -97,6 +97,7 @@ Public Class ChangeIconTests
         ChangeIcon.ChangeIcon.j(_Folder, TelmeTo.mduCodes.IconSourceType.IconFile, _file)
         Assert.Equal(_Icon, AppliedIcon())
         Assert.Equal(_count + 1, TelmeTo.mduCodes.Settings.ChangeCount)
+        Assert.Equal(_Icon, IO.File.ReadAllBytes(_file))
     End Sub
 
     <Fact>
@@ -113,6 +114,14 @@ Public Class ChangeIconTests
         IO.File.WriteAllText(IO.Path.Combine(_Folder, "desktop.ini"), "[.ShellClassInfo]" & vbLf & "FileFolderShellIcon=1-2.ico" & vbLf)
         ChangeIcon.ChangeIcon.j(_Folder, TelmeTo.mduCodes.IconSourceType.RemoveIcon, "")
         Assert.False(IO.File.Exists(IO.Path.Combine(_Folder, "desktop.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveIcon_DeletesTheIconThatTheWindowsFormNames()
+        IO.File.WriteAllText(IO.Path.Combine(_Folder, "desktop.ini"), "[.ShellClassInfo]" & vbCrLf & "IconResource=1-2.ico" & vbCrLf)
+        IO.File.WriteAllBytes(IO.Path.Combine(_Folder, "1-2.ico"), _Icon)
+        ChangeIcon.ChangeIcon.j(_Folder, TelmeTo.mduCodes.IconSourceType.RemoveIcon, "")
+        Assert.Empty(IO.Directory.GetFiles(_Folder))
     End Sub
 
     <Fact>

@@ -171,14 +171,15 @@ Public Module ChangeIcon
                     Dim _mnis As String() = FileIO.FileSystem.ReadAllText(_Folder & "\" & "desktop.ini").Split(CChar(vbNewLine))
                     For i As Integer = 0 To _mnis.Length - 1 Step 1
                         If (_mnis(i).Trim.StartsWith("IconResource")) Then
-                            Dim _file As String = _mnis(i).Replace("IconResource", "")
+                            Dim _file As String = _mnis(i).Replace("IconResource=", "")
                             Dim _fs As String() = _file.Split(CChar(","))
-                            Dim _baseDir As String = Path.GetFullPath(_Folder & "\" & "DesktopFile\")
-                            Dim _target As String = Path.GetFullPath(_Folder & "\" & "DesktopFile\" & _fs(0).Trim)
-                            ' Deletes only when the resolved name stays under DesktopFile. For
-                            ' example, "..\..\x.ico" resolves outside it and is skipped.
+                            Dim _baseDir As String = Path.GetFullPath(_Folder & "\")
+                            Dim _target As String = Path.GetFullPath(_Folder & "\" & _fs(0).Trim)
+                            ' Deletes only when the resolved name stays in the folder, where Change
+                            ' writes the icon. For example, "..\..\x.ico" resolves outside it and is
+                            ' skipped.
                             If _target.StartsWith(_baseDir, StringComparison.OrdinalIgnoreCase) Then
-                                FileIO.FileSystem.DeleteFile(_Folder & "\" & "DesktopFile\" & _fs(0).Trim, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                                FileIO.FileSystem.DeleteFile(_Folder & "\" & _fs(0).Trim, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                             End If
                         End If
                     Next i
@@ -347,7 +348,8 @@ Public Module ChangeIcon
             End If
             Dim THeRes As String = CStr(CInt((Rnd() * 1000))) & "-" & CStr(CInt((Rnd() * 2000)))
             If FileIO.FileSystem.DirectoryExists(TheAdd) Then
-                Dim _SelectedIconPath As String = _Path
+                Dim _SelectedIconPath As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & TheRes & ".ico" ' Copy the caller's file to "Temp + TheRes + .ico"
+                FileIO.FileSystem.CopyFile(_Path, _SelectedIconPath, True)
                 Dim _TheAddIconPath As String = TheAdd & "\" & TheRes & ".ico" ' Save it To "TheAdd + TheRes + .ico"
                 Dim _SavedToTemp As String = mduCodes.Settings.TempDirectory & "\" & TheRes & ".ico" '' Save It To Temp/TheRes + .ico"
                 Dim _FolderIniFile As String = TheAdd & "\" & "desktop.ini" ' Save it To "TheAdd + desktop.ini"
@@ -406,15 +408,14 @@ Public Module ChangeIcon
                 P.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                 P.Start()
                 FileIO.FileSystem.CopyFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & "desktop.ini", _FolderIniFile)
-                ' Copies from the caller's file itself, not from the TempDirectory copy.
+                ' Copies from the temp copy of the caller's file, not from the TempDirectory copy.
                 FileIO.FileSystem.CopyFile(_SelectedIconPath, _TheAddIconPath)
                 FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes = IO.FileAttributes.Normal
                 FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.Hidden
                 FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes = FileIO.FileSystem.GetFileInfo(TheAdd & "\" & "desktop.ini").Attributes Or FileAttributes.System
                 FileIO.FileSystem.GetFileInfo(TheAdd & "\" & TheRes & ".ico").Attributes = FileAttributes.Hidden
                 P.Start()
-                ' _SelectedIconPath is the caller's file here, so the source icon is permanently
-                ' deleted after being copied.
+                ' Removes the temp copy; the caller's file stays.
                 FileIO.FileSystem.DeleteFile((_SelectedIconPath), _
                 Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                 Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)

@@ -110,8 +110,8 @@ Public Class frmLibrary
 
     ''' <summary>
     ''' Applies the current choice to SelectedPath through Change and closes; with nothing chosen
-    ''' nothing happens. An icon that is no database row goes to Change as a temp .ico, since
-    ''' Change deletes the file it is given.
+    ''' nothing happens. An icon that is no database row goes to Change as a temp .ico, deleted
+    ''' after it is applied.
     ''' </summary>
     Public Sub ApplyIcon()
         If Style = WindowStyle.DataBase Then
@@ -123,6 +123,7 @@ Public Class frmLibrary
             Dim _TempIcon As String = IO.Path.GetTempFileName()
             IO.File.WriteAllBytes(_TempIcon, _Icon)
             Change(SelectedPath, _TempIcon)
+            IO.File.Delete(_TempIcon)
         End If
         Close()
     End Sub
