@@ -87,14 +87,14 @@ Public Module ChangeIcon
                 ' Catch handles.
                 If CBool(_CheckRowNumber(CLng(Code))) Then
                     Change(_FolderPath, CInt(Code))
-                    ' Change reports its own errors and never throws, so the count also goes up
-                    ' when Change showed an error.
-                    mduCodes.Settings.CountChange()
+                    ' Change reports its own errors and never throws; _CanExit tells whether it
+                    ' reached its end, and only then is the change counted.
+                    If _CanExit Then mduCodes.Settings.CountChange()
                 End If
             Case mduCodes.IconSourceType.IconFile
                 Check()
                 Change(_FolderPath, Code)
-                mduCodes.Settings.CountChange()
+                If _CanExit Then mduCodes.Settings.CountChange()
             Case mduCodes.IconSourceType.RemoveIcon
                 Try
                     RemoveFolderIcon(_FolderPath)
@@ -194,7 +194,7 @@ Public Module ChangeIcon
                     FileIO.FileSystem.DeleteFile(_Folder & "\" & "desktop.ini", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                 End If
             Catch ex As Exception
-
+                Throw
             End Try
         End Try
         ' SHCNE_ASSOCCHANGED makes the shell refresh icons; it is sent even when nothing was
@@ -327,9 +327,11 @@ Public Module ChangeIcon
             Else
                 ' Reached only after the folder's old icon was removed and TempDirectory was
                 ' created.
+                _CanExit = False
                 frmMes.msgInvalidPath.Show()
             End If
         Catch ex As Exception
+            _CanExit = False
             frmMes.msgError.Show()
             Exit Sub
         End Try
@@ -427,9 +429,11 @@ Public Module ChangeIcon
                 di.Refresh()
                 _CanExit = True
             Else
+                _CanExit = False
                 frmMes.msgInvalidPath.Show()
             End If
         Catch ex As Exception
+            _CanExit = False
             frmMes.msgError.Show()
             Exit Sub
         End Try
