@@ -203,6 +203,7 @@ Partial Public Class UC_CreateNewIconAdvanced
                             Dim g As Graphics = Graphics.FromImage(myText)
                             Dim m_StringFormat2 As StringFormat = New StringFormat()
                             g.DrawString(txtText.Text, MyFont, New SolidBrush(txtColor.Color), New Rectangle(0, 0, rect.Width, rect.Height), m_StringFormat)
+                            g.Dispose()
 
                             Dim rText As Image = RotatedImage(myText)
 
@@ -212,6 +213,7 @@ Partial Public Class UC_CreateNewIconAdvanced
 
 
                     ' Draw Icons
+                    mygraph.Dispose()
                     pbImagePreView.Image = img
                 Else
                     ' Exit Sub leaves the Try before UpdateSelectedIcon runs, so a missing custom
@@ -347,6 +349,7 @@ Partial Public Class UC_CreateNewIconAdvanced
                             Dim g As Graphics = Graphics.FromImage(myText)
                             Dim m_StringFormat2 As StringFormat = New StringFormat()
                             g.DrawString(txtText.Text, MyFont, New SolidBrush(txtColor.Color), New Rectangle(0, 0, rect2.Width, rect2.Height), m_StringFormat)
+                            g.Dispose()
 
                             Dim rText As Image = RotatedImage(myText)
 
@@ -354,6 +357,7 @@ Partial Public Class UC_CreateNewIconAdvanced
                         End If
                     End If
 
+                    mygraph.Dispose()
                     pbImagePreView.Image = img
                 End If
 
@@ -396,6 +400,7 @@ Partial Public Class UC_CreateNewIconAdvanced
                         End Select
                         Dim MyFont As Font = txtFont.Tag
                         mygraph.DrawString(txtText.Text, MyFont, New SolidBrush(txtColor.Color), New Rectangle(10, 10, 512 - 20, 512 - 20), m_StringFormat)
+                        mygraph.Dispose()
                     End If
                 End If
             End If
@@ -425,15 +430,20 @@ Partial Public Class UC_CreateNewIconAdvanced
     End Sub
     Public Function _GetImage(Index As Integer) As Bitmap
         _dbConnection = New SQLiteConnection(ResourceStrings.GetString(24836) & Settings.IconPath & ResourceStrings.GetString(24862))
-        _dbConnection.Open()
-        ' The combo index is zero-based while the lookup key starts at 1, hence Index + 1.
-        Dim MyDa As New SQLiteDataAdapter(ResourceStrings.GetString(46828) & CStr(Index + 1), _dbConnection)
-        Dim dt As New DataTable
-        MyDa.Fill(dt)
-        ' Only the first returned row is read. A template key with no row throws here, and
-        ' RefreshPreview's catch then ends the refresh silently.
-        _previewBounds = New Rectangle(dt.Rows(0)(ResourceStrings.GetString(46906)), dt.Rows(0)(ResourceStrings.GetString(46918)), dt.Rows(0)(ResourceStrings.GetString(46930)), dt.Rows(0)(ResourceStrings.GetString(46942)))
-        Return ImageFromData(dt.Rows(0)(ResourceStrings.GetString(46954)))
+        Try
+            _dbConnection.Open()
+            ' The combo index is zero-based while the lookup key starts at 1, hence Index + 1.
+            Dim MyDa As New SQLiteDataAdapter(ResourceStrings.GetString(46828) & CStr(Index + 1), _dbConnection)
+            Dim dt As New DataTable
+            MyDa.Fill(dt)
+            ' Only the first returned row is read. A template key with no row throws here, and
+            ' RefreshPreview's catch then ends the refresh silently.
+            _previewBounds = New Rectangle(dt.Rows(0)(ResourceStrings.GetString(46906)), dt.Rows(0)(ResourceStrings.GetString(46918)), dt.Rows(0)(ResourceStrings.GetString(46930)), dt.Rows(0)(ResourceStrings.GetString(46942)))
+            Return ImageFromData(dt.Rows(0)(ResourceStrings.GetString(46954)))
+        Finally
+            ' Closed on every refresh, also when the lookup throws.
+            _dbConnection.Dispose()
+        End Try
     End Function
 
     Private Sub OnSettingsChanged(sender As Object, e As EventArgs) Handles txtText.EditValueChanged, txtAngle.EditValueChanged, txtLeft.EditValueChanged, txtTop.EditValueChanged, cbFlip.SelectedIndexChanged, cbFlipImage.SelectedIndexChanged, cbFlipFore.SelectedIndexChanged, chkStretch.CheckedChanged
