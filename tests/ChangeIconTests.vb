@@ -1,5 +1,5 @@
 ''' <summary>
-''' ChangeIcon's direct jobs through ChangeIcon.j, and Main's wrong input through ChangeIcon.exe.
+''' ChangeIcon's direct jobs through ChangeIcon.RunCommand, and Main's wrong input through ChangeIcon.exe.
 ''' The icon database is the one the build makes beside the tests (Settings.IconPath and DBName).
 ''' </summary>
 Public Class ChangeIconTests
@@ -37,7 +37,7 @@ Public Class ChangeIconTests
     End Function
 
     ''' <summary>
-    ''' Calls j while a timer records the title of every window that opens and closes it.
+    ''' Calls RunCommand while a timer records the title of every window that opens and closes it.
     ''' </summary>
     Private Function ShownWhile(ByVal _Type As TelmeTo.mduCodes.IconSourceType, ByVal _Code As String, ByVal _Path As String) As String
         Dim _shown As String = ""
@@ -49,7 +49,7 @@ Public Class ChangeIconTests
                                         Next
                                     End Sub
             _timer.Start()
-            ChangeIcon.ChangeIcon.j(_Path, _Type, _Code)
+            ChangeIcon.ChangeIcon.RunCommand(_Path, _Type, _Code)
         End Using
         Return _shown
     End Function
@@ -73,7 +73,7 @@ Public Class ChangeIconTests
         RunSql("insert into IconsTable (RowNumber, Icon) values (900001, @Icon)")
         Try
             Dim _count As Integer = TelmeTo.mduCodes.Settings.ChangeCount
-            ChangeIcon.ChangeIcon.j(_Folder, TelmeTo.mduCodes.IconSourceType.DataBase, "900001")
+            ChangeIcon.ChangeIcon.RunCommand(_Folder, TelmeTo.mduCodes.IconSourceType.DataBase, "900001")
             Assert.Equal(_Icon, AppliedIcon())
             Assert.Equal(_count + 1, TelmeTo.mduCodes.Settings.ChangeCount)
         Finally
@@ -84,7 +84,7 @@ Public Class ChangeIconTests
     <Fact>
     Public Sub DataBase_UnknownRowChangesNothing()
         Dim _count As Integer = TelmeTo.mduCodes.Settings.ChangeCount
-        ChangeIcon.ChangeIcon.j(_Folder, TelmeTo.mduCodes.IconSourceType.DataBase, "900002")
+        ChangeIcon.ChangeIcon.RunCommand(_Folder, TelmeTo.mduCodes.IconSourceType.DataBase, "900002")
         Assert.False(IO.File.Exists(IO.Path.Combine(_Folder, "desktop.ini")))
         Assert.Equal(_count, TelmeTo.mduCodes.Settings.ChangeCount)
     End Sub
@@ -94,7 +94,7 @@ Public Class ChangeIconTests
         Dim _file As String = _Folder & ".ico"
         IO.File.WriteAllBytes(_file, _Icon)
         Dim _count As Integer = TelmeTo.mduCodes.Settings.ChangeCount
-        ChangeIcon.ChangeIcon.j(_Folder, TelmeTo.mduCodes.IconSourceType.IconFile, _file)
+        ChangeIcon.ChangeIcon.RunCommand(_Folder, TelmeTo.mduCodes.IconSourceType.IconFile, _file)
         Assert.Equal(_Icon, AppliedIcon())
         Assert.Equal(_count + 1, TelmeTo.mduCodes.Settings.ChangeCount)
         Assert.Equal(_Icon, IO.File.ReadAllBytes(_file))
@@ -112,7 +112,7 @@ Public Class ChangeIconTests
     <Fact>
     Public Sub RemoveIcon_TakesDesktopIniAway()
         IO.File.WriteAllText(IO.Path.Combine(_Folder, "desktop.ini"), "[.ShellClassInfo]" & vbLf & "FileFolderShellIcon=1-2.ico" & vbLf)
-        ChangeIcon.ChangeIcon.j(_Folder, TelmeTo.mduCodes.IconSourceType.RemoveIcon, "")
+        ChangeIcon.ChangeIcon.RunCommand(_Folder, TelmeTo.mduCodes.IconSourceType.RemoveIcon, "")
         Assert.False(IO.File.Exists(IO.Path.Combine(_Folder, "desktop.ini")))
     End Sub
 
@@ -120,7 +120,7 @@ Public Class ChangeIconTests
     Public Sub RemoveIcon_DeletesTheIconThatTheWindowsFormNames()
         IO.File.WriteAllText(IO.Path.Combine(_Folder, "desktop.ini"), "[.ShellClassInfo]" & vbCrLf & "IconResource=1-2.ico" & vbCrLf)
         IO.File.WriteAllBytes(IO.Path.Combine(_Folder, "1-2.ico"), _Icon)
-        ChangeIcon.ChangeIcon.j(_Folder, TelmeTo.mduCodes.IconSourceType.RemoveIcon, "")
+        ChangeIcon.ChangeIcon.RunCommand(_Folder, TelmeTo.mduCodes.IconSourceType.RemoveIcon, "")
         Assert.Empty(IO.Directory.GetFiles(_Folder))
     End Sub
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' ChangeIcon's windows, shown as j shows them (without blocking) and driven through their
+''' ChangeIcon's windows, shown as RunCommand shows them (without blocking) and driven through their
 ''' controls. A timer closes any modal message (msgInvalidPath, msgError) so none can hang a test.
 ''' </summary>
 Public Class ChangeIconWindowsTests

@@ -9,7 +9,7 @@ Imports System.Threading
 Imports System.Data.SQLite
 ''' <summary>
 ''' Applies or removes a custom folder icon by writing a hidden desktop.ini and .ico into the
-''' folder. Main reads the command line and either opens a dialog or calls j.
+''' folder. Main reads the command line and either opens a dialog or calls RunCommand.
 ''' </summary>
 Public Module ChangeIcon
     ''' <summary>
@@ -43,16 +43,16 @@ Public Module ChangeIcon
         End If
         Try
             ' Only the last argument is tested, so the switch must come after any path.
-            If (Environment.GetCommandLineArgs.Last.EndsWith("-Settings")) Then
+            If Environment.GetCommandLineArgs.Last.EndsWith("-Settings") Then
                 Dim _frmSettings As New frmSettings
                 _frmSettings.ShowDialog()
-            ElseIf (Environment.GetCommandLineArgs.Last.EndsWith("-ChangeBackground")) Then
+            ElseIf Environment.GetCommandLineArgs.Last.EndsWith("-ChangeBackground") Then
                 ' All arguments are joined with "* * *" and the application directory plus a fixed
                 ' text is removed. The text before the first "/" becomes the selected path.
                 Dim _FullCode As String = ( _
             (Join(Environment.GetCommandLineArgs, "* * *").Replace((My.Application.Info.DirectoryPath & "UNREADABLE_STRING"), "")))
 
-                Dim _Path As String() = _FullCode.Split(CChar("/"))
+                Dim _Path As String() = _FullCode.Split("/"c)
 
                 Dim _frmChangeBack As New frmChangebackground
                 _frmChangeBack.SelectedPath = _Path(0).Trim
@@ -62,10 +62,10 @@ Public Module ChangeIcon
                 ' not a number, throws and is swallowed by the Catch below, so the program ends
                 ' with no message.
                 Dim _FullCode As String() = ( _
-            (Join(Environment.GetCommandLineArgs, "* * *").Replace((My.Application.Info.DirectoryPath & "UNREADABLE_STRING"), ""))).Split(CChar("|"))
+            (Join(Environment.GetCommandLineArgs, "* * *").Replace((My.Application.Info.DirectoryPath & "UNREADABLE_STRING"), ""))).Split("|"c)
                 ' A blank folder part exits without doing anything.
                 If Not (_FullCode(0).Trim = "") Then
-                    j(_FullCode(0).Trim, CType(CInt(_FullCode(1).Trim), mduCodes.IconSourceType), _FullCode(2).Trim)
+                    RunCommand(_FullCode(0).Trim, CType(CInt(_FullCode(1).Trim), mduCodes.IconSourceType), _FullCode(2).Trim)
                 Else
                     Application.Exit()
                     Exit Sub
@@ -78,14 +78,14 @@ Public Module ChangeIcon
     ''' Dispatches on the icon source type. Every branch that shows a window calls Check first,
     ''' except RemoveIcon and Settings.
     ''' </summary>
-    Public Sub j(ByVal _FolderPath As String, ByVal Type As mduCodes.IconSourceType, ByVal Code As String)
+    Public Sub RunCommand(ByVal _FolderPath As String, ByVal Type As mduCodes.IconSourceType, ByVal Code As String)
         Select Case Type
             Case mduCodes.IconSourceType.DataBase
                 Check()
                 ' Code is looked up as a Long but passed to Change as an Integer. A code above
                 ' Integer.MaxValue passes the lookup and then throws in CInt, which only Main's
                 ' Catch handles.
-                If CBool(_CheckRowNumber(CLng(Code))) Then
+                If _CheckRowNumber(CLng(Code)) Then
                     Change(_FolderPath, CInt(Code))
                     ' Change reports its own errors and never throws; _CanExit tells whether it
                     ' reached its end, and only then is the change counted.
@@ -168,18 +168,18 @@ Public Module ChangeIcon
                     ' CChar keeps only the first character of vbNewLine (CR), so every piece after
                     ' the first starts with LF; the Trim below is what lets StartsWith still
                     ' match.
-                    Dim _mnis As String() = FileIO.FileSystem.ReadAllText(_Folder & "\" & "desktop.ini").Split(CChar(vbNewLine))
-                    For i As Integer = 0 To _mnis.Length - 1 Step 1
-                        If (_mnis(i).Trim.StartsWith("IconResource")) Then
-                            Dim _file As String = _mnis(i).Replace("IconResource=", "")
-                            Dim _fs As String() = _file.Split(CChar(","))
+                    Dim _Lines As String() = FileIO.FileSystem.ReadAllText(_Folder & "\" & "desktop.ini").Split(CChar(vbNewLine))
+                    For i As Integer = 0 To _Lines.Length - 1 Step 1
+                        If _Lines(i).Trim.StartsWith("IconResource") Then
+                            Dim _file As String = _Lines(i).Replace("IconResource=", "")
+                            Dim _IconParts As String() = _file.Split(","c)
                             Dim _baseDir As String = Path.GetFullPath(_Folder & "\")
-                            Dim _target As String = Path.GetFullPath(_Folder & "\" & _fs(0).Trim)
+                            Dim _target As String = Path.GetFullPath(_Folder & "\" & _IconParts(0).Trim)
                             ' Deletes only when the resolved name stays in the folder, where Change
                             ' writes the icon. For example, "..\..\x.ico" resolves outside it and is
                             ' skipped.
                             If _target.StartsWith(_baseDir, StringComparison.OrdinalIgnoreCase) Then
-                                FileIO.FileSystem.DeleteFile(_Folder & "\" & _fs(0).Trim, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                                FileIO.FileSystem.DeleteFile(_Folder & "\" & _IconParts(0).Trim, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                             End If
                         End If
                     Next i
@@ -225,33 +225,28 @@ Public Module ChangeIcon
             ' Clears any earlier icon first, because the CopyFile calls below do not overwrite and
             ' throw if desktop.ini already exists.
             RemoveFolderIcon(TheAdd)
-            If Not Directory.Exists((mduCodes.Settings.TempDirectory)) Then
+            If Not Directory.Exists(mduCodes.Settings.TempDirectory) Then
                 Directory.CreateDirectory(mduCodes.Settings.TempDirectory)
             End If
             ' Name is two rounded random numbers, 0–1000 and 0–2000. For example, Rnd values
-            ' 0.4217 and 0.8 give "422-1600". VB names ignore case, so THeRes and TheRes are the
-            ' same variable.
-            Dim THeRes As String = CStr(CInt((Rnd() * 1000))) & "-" & CStr(CInt((Rnd() * 2000)))
+            ' 0.4217 and 0.8 give "422-1600".
+            Dim TheRes As String = CStr(CInt(Rnd() * 1000)) & "-" & CStr(CInt(Rnd() * 2000))
             If FileIO.FileSystem.DirectoryExists(TheAdd) Then
                 Dim _SelectedIconPath As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & TheRes & ".ico" ' Get From DataBase And save it to "Temp + TheRes + .ico" file
                 Dim _TheAddIconPath As String = TheAdd & "\" & TheRes & ".ico" ' Save it To "TheAdd + TheRes + .ico"
                 FileIO.FileSystem.WriteAllBytes(_SelectedIconPath, _GetIcon(idx), False)
                 Dim _SavedToTemp As String = mduCodes.Settings.TempDirectory & "\" & TheRes & ".ico" '' Save It To Temp/TheRes + .ico"
                 Dim _FolderIniFile As String = TheAdd & "\" & "desktop.ini" ' Save it To "TheAdd + desktop.ini"
-                Dim _Res As String
 
                 Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder
 
                 ' Any OS name without "Win" gets the FileFolderShellIcon key instead of
                 ' IconResource.
                 If My.Computer.Info.OSFullName.Contains("Win") Then
-                    _Res = "[.ShellClassInfo]"
-                    sb.AppendLine(_Res)
-                    _Res = ("IconResource=" & TheRes & ".ico")
-                    sb.AppendLine(_Res)
+                    sb.AppendLine("[.ShellClassInfo]")
+                    sb.AppendLine("IconResource=" & TheRes & ".ico")
                     ' Written as one line, exactly as it stands.
-                    _Res = "System.IsPinnedToNameSpaceTree | System.FolderType= | InfoTip= | ConfirmFileOp= | OpenSelect= | ForceExpando | HostClassID=| Logo="
-                    sb.AppendLine(_Res)
+                    sb.AppendLine("System.IsPinnedToNameSpaceTree | System.FolderType= | InfoTip= | ConfirmFileOp= | OpenSelect= | ForceExpando | HostClassID=| Logo=")
                     sb.AppendLine()
 
                     sb.AppendLine("[ViewState]")
@@ -263,10 +258,8 @@ Public Module ChangeIcon
                     ' TempDirectory and to the target folder.
                     FileIO.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & "desktop.ini", sb.ToString, False)
                 Else
-                    _Res = "[.ShellClassInfo]"
-                    sb.AppendLine(_Res)
-                    _Res = ("FileFolderShellIcon=" & TheRes & ".ico")
-                    sb.AppendLine(_Res)
+                    sb.AppendLine("[.ShellClassInfo]")
+                    sb.AppendLine("FileFolderShellIcon=" & TheRes & ".ico")
                     sb.AppendLine()
 
                     sb.AppendLine("[ViewState]")
@@ -312,7 +305,7 @@ Public Module ChangeIcon
                 P.Start()
                 ' Removes the temp file written from the database; the copies in TempDirectory and
                 ' the target folder remain.
-                FileIO.FileSystem.DeleteFile((_SelectedIconPath), _
+                FileIO.FileSystem.DeleteFile(_SelectedIconPath, _
                 Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                 Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                 ' Only the last assignment sticks: ReadOnly plus Directory. Explorer reads a
@@ -345,27 +338,23 @@ Public Module ChangeIcon
 
             Randomize()
             RemoveFolderIcon(TheAdd)
-            If Not Directory.Exists((mduCodes.Settings.TempDirectory)) Then
+            If Not Directory.Exists(mduCodes.Settings.TempDirectory) Then
                 Directory.CreateDirectory(mduCodes.Settings.TempDirectory)
             End If
-            Dim THeRes As String = CStr(CInt((Rnd() * 1000))) & "-" & CStr(CInt((Rnd() * 2000)))
+            Dim TheRes As String = CStr(CInt(Rnd() * 1000)) & "-" & CStr(CInt(Rnd() * 2000))
             If FileIO.FileSystem.DirectoryExists(TheAdd) Then
                 Dim _SelectedIconPath As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & TheRes & ".ico" ' Copy the caller's file to "Temp + TheRes + .ico"
                 FileIO.FileSystem.CopyFile(_Path, _SelectedIconPath, True)
                 Dim _TheAddIconPath As String = TheAdd & "\" & TheRes & ".ico" ' Save it To "TheAdd + TheRes + .ico"
                 Dim _SavedToTemp As String = mduCodes.Settings.TempDirectory & "\" & TheRes & ".ico" '' Save It To Temp/TheRes + .ico"
                 Dim _FolderIniFile As String = TheAdd & "\" & "desktop.ini" ' Save it To "TheAdd + desktop.ini"
-                Dim _Res As String
 
                 Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder
 
                 If My.Computer.Info.OSFullName.Contains("Win") Then
-                    _Res = "[.ShellClassInfo]"
-                    sb.AppendLine(_Res)
-                    _Res = ("IconResource=" & TheRes & ".ico")
-                    sb.AppendLine(_Res)
-                    _Res = "System.IsPinnedToNameSpaceTree | System.FolderType= | InfoTip= | ConfirmFileOp= | OpenSelect= | ForceExpando | HostClassID=| Logo="
-                    sb.AppendLine(_Res)
+                    sb.AppendLine("[.ShellClassInfo]")
+                    sb.AppendLine("IconResource=" & TheRes & ".ico")
+                    sb.AppendLine("System.IsPinnedToNameSpaceTree | System.FolderType= | InfoTip= | ConfirmFileOp= | OpenSelect= | ForceExpando | HostClassID=| Logo=")
                     sb.AppendLine()
 
                     sb.AppendLine("[ViewState]")
@@ -375,10 +364,8 @@ Public Module ChangeIcon
                     sb.AppendLine()
                     FileIO.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.Temp & "\" & "desktop.ini", sb.ToString, False)
                 Else
-                    _Res = "[.ShellClassInfo]"
-                    sb.AppendLine(_Res)
-                    _Res = ("FileFolderShellIcon=" & TheRes & ".ico")
-                    sb.AppendLine(_Res)
+                    sb.AppendLine("[.ShellClassInfo]")
+                    sb.AppendLine("FileFolderShellIcon=" & TheRes & ".ico")
                     sb.AppendLine()
 
                     sb.AppendLine("[ViewState]")
@@ -418,7 +405,7 @@ Public Module ChangeIcon
                 FileIO.FileSystem.GetFileInfo(TheAdd & "\" & TheRes & ".ico").Attributes = FileAttributes.Hidden
                 P.Start()
                 ' Removes the temp copy; the caller's file stays.
-                FileIO.FileSystem.DeleteFile((_SelectedIconPath), _
+                FileIO.FileSystem.DeleteFile(_SelectedIconPath, _
                 Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                 Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                 Dim di As DirectoryInfo = New DirectoryInfo(TheAdd)
@@ -441,10 +428,9 @@ Public Module ChangeIcon
 #End Region
 
     ''' <summary>
-    ''' Declared without a return type, so it returns a boxed Boolean; callers convert it with
-    ''' CBool. True when at least one row has this RowNumber.
+    ''' True when at least one row has this RowNumber.
     ''' </summary>
-    Public Function _CheckRowNumber(ByVal _ID As Long)
+    Public Function _CheckRowNumber(ByVal _ID As Long) As Boolean
         Dim _SQLitecn As New SQLiteConnection("Data Source=" & mduCodes.Settings.IconPath & Settings.DBName)
         Dim _Adapter As New SQLiteDataAdapter("select * from IconsTable where RowNumber=@ID", _SQLitecn)
         _Adapter.SelectCommand.Parameters.AddWithValue("@ID", _ID)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The icon library window for one folder, in the style j asks for. The user picks or makes an
+''' The icon library window for one folder, in the style RunCommand asks for. The user picks or makes an
 ''' icon and Apply hands it to Change for SelectedPath.
 ''' </summary>
 Public Class frmLibrary

@@ -6,7 +6,7 @@ Namespace TelmeTo
 Public Module mduCodes
 
     ''' <summary>
-    ''' The type part of ChangeIcon's "folder|type|code" argument, in the order ChangeIcon.j lists them.
+    ''' The type part of ChangeIcon's "folder|type|code" argument, in the order ChangeIcon.RunCommand lists them.
     ''' </summary>
     Public Enum IconSourceType
         DataBase
