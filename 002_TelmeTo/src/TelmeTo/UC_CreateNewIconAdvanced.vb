@@ -15,12 +15,6 @@ Partial Public Class UC_CreateNewIconAdvanced
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' WithEvents lets handlers declared with Handles bind to these controls. Assigning a new
-    ''' instance to one of these fields moves those handlers from the old control to the new one.
-    ''' Being Friend, the fields can be reached from anywhere in the assembly, not just this
-    ''' control.
-    ''' </summary>
     Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
     Friend WithEvents txtFont As DevExpress.XtraEditors.ButtonEdit
     Friend WithEvents cbLocation As DevExpress.XtraEditors.ComboBoxEdit
@@ -100,11 +94,6 @@ Partial Public Class UC_CreateNewIconAdvanced
     Friend WithEvents LayoutControlGroup10 As DevExpress.XtraLayout.LayoutControlGroup
     Friend WithEvents LayoutControlItem32 As DevExpress.XtraLayout.LayoutControlItem
 
-    ''' <summary>
-    ''' Dim at class level makes these fields private. Until assigned, the Rectangle and Point
-    ''' fields are all zero, the Double is 0, and the arrays and connection are Nothing. Code
-    ''' reading them must allow for those starting values.
-    ''' </summary>
     Dim _previewBounds As Rectangle
     Dim _imageBytes As Byte()
     Dim _previewBytes As Byte() = Nothing
@@ -124,10 +113,6 @@ Partial Public Class UC_CreateNewIconAdvanced
 
 #Region " New "
 
-    ''' <summary>
-    ''' Every control field is Nothing until InitializeComponent runs. Any setup that touches the
-    ''' editors, layout items or preview box must come after this call.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -135,15 +120,9 @@ Partial Public Class UC_CreateNewIconAdvanced
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Disposing is False when this runs from the finalizer. In that case other managed objects
-        ' may already be collected, so the component list is released only on an explicit Dispose.
-        ' The Nothing check covers the case where no components were ever added to the container.
         If disposing AndAlso _components IsNot Nothing Then
             _components.Dispose()
         End If
-        ' This runs on both paths so the base control always frees its window handle and child
-        ' controls. It stays last so that the components are released before the base class tears
-        ' itself down.
         MyBase.Dispose(disposing)
     End Sub
 
@@ -259,7 +238,7 @@ Partial Public Class UC_CreateNewIconAdvanced
             txtFont.Tag = _dialog.Font
             txtFont.Text = _dialog.Font.Name
         End Using
-        OnFontChanged(txtFont, EventArgs.Empty)
+        OnTextFontChanged(txtFont, EventArgs.Empty)
     End Sub
 
     ''' <summary>

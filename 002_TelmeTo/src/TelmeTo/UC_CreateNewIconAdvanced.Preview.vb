@@ -13,7 +13,7 @@ Namespace TelmeTo
 Partial Public Class UC_CreateNewIconAdvanced
     Inherits DevExpress.XtraEditors.XtraUserControl
 
-    Private _lastTick As Long
+    Private _rotationAngle As Long
 
     Private Sub RefreshPreview(sender As Object, e As EventArgs) Handles txtImagePath.EditValueChanged, txtCustomImage.EditValueChanged
         Try
@@ -89,7 +89,7 @@ Partial Public Class UC_CreateNewIconAdvanced
 
                     Dim mygraph As Graphics = Graphics.FromImage(img)
 
-                    'Draw ForeGrand image
+                    'Draw foreground image
                     If txtImagePath.Text.Trim <> "" AndAlso chkImage.Checked Then
                         Dim imgFore As Image = ImageFromData(FileIO.FileSystem.ReadAllBytes(txtImagePath.Text))
 
@@ -201,7 +201,6 @@ Partial Public Class UC_CreateNewIconAdvanced
 
                             Dim myText As Bitmap = New Bitmap(rect.Width, rect.Height)
                             Dim g As Graphics = Graphics.FromImage(myText)
-                            Dim m_StringFormat2 As StringFormat = New StringFormat()
                             g.DrawString(txtText.Text, MyFont, New SolidBrush(txtColor.Color), New Rectangle(0, 0, rect.Width, rect.Height), m_StringFormat)
                             g.Dispose()
 
@@ -221,7 +220,7 @@ Partial Public Class UC_CreateNewIconAdvanced
                     ' untouched.
                     If Not FileIO.FileSystem.FileExists(txtCustomImage.Text) Then Exit Sub
 
-                    Dim rect2 As Rectangle
+                    Dim rect As Rectangle
                     Dim FileData As Byte() = FileIO.FileSystem.ReadAllBytes(txtCustomImage.Text)
 
                     Dim img As Bitmap = ImageFromData(FileData)
@@ -234,28 +233,28 @@ Partial Public Class UC_CreateNewIconAdvanced
                         img.RotateFlip(RotateFlipType.Rotate180FlipNone)
                     End If
 
-                    Dim newValue As New Rectangle
+                    Dim imageArea As New Rectangle
 
                     ' A Rectangle in txtCustomImage.Tag marks the drawing area inside the custom
                     ' image. Without one, the whole image is used, shifted by the left and top
                     ' offsets.
                     If txtCustomImage.Tag Is Nothing = False Then
-                        rect2 = CType(txtCustomImage.Tag, Rectangle)
-                        newValue = CType(txtCustomImage.Tag, Rectangle)
-                        rect2 = New Rectangle(rect2.X + txtLeft.Text, rect2.Y + txtTop.Text, rect2.Width - txtLeft.Text, rect2.Height - txtTop.Text)
+                        rect = CType(txtCustomImage.Tag, Rectangle)
+                        imageArea = CType(txtCustomImage.Tag, Rectangle)
+                        rect = New Rectangle(rect.X + txtLeft.Text, rect.Y + txtTop.Text, rect.Width - txtLeft.Text, rect.Height - txtTop.Text)
                     Else
                         ' Example: a 256x256 image with left 10 and top 20 gives an area at 10,20
                         ' sized 246x236, so the right and bottom edges stay on the image edge.
-                        rect2 = New Rectangle(txtLeft.Text, txtTop.Text, img.Width - txtLeft.Text, img.Height - txtTop.Text)
-                        newValue = rect2
+                        rect = New Rectangle(txtLeft.Text, txtTop.Text, img.Width - txtLeft.Text, img.Height - txtTop.Text)
+                        imageArea = rect
                     End If
                     ' Each offset is capped at half the area size, so the text area can never
                     ' shrink below half its width or height.
-                    txtLeft.Properties.MaxValue = newValue.Width / 2
-                    txtTop.Properties.MaxValue = newValue.Height / 2
+                    txtLeft.Properties.MaxValue = imageArea.Width / 2
+                    txtTop.Properties.MaxValue = imageArea.Height / 2
                     Dim mygraph As Graphics = Graphics.FromImage(img)
 
-                    'Draw ForeGrand image
+                    'Draw foreground image
                     If txtImagePath.Text.Trim <> "" AndAlso chkImage.Checked Then
                         Dim imgFore As Image = ImageFromData(FileIO.FileSystem.ReadAllBytes(txtImagePath.Text))
                         Dim ForePercent As Double = (imgFore.Height / imgFore.Width)
@@ -276,34 +275,34 @@ Partial Public Class UC_CreateNewIconAdvanced
 
 
                         'Calculate Small X and Y Foreground
-                        If (ForePercent * imgFore.Height) > newValue.Height Or ForePercent = 1 Then
-                            If imgFore.Height > newValue.Height Then
-                                ForePercent = (newValue.Height / imgFore.Height)
+                        If (ForePercent * imgFore.Height) > imageArea.Height Or ForePercent = 1 Then
+                            If imgFore.Height > imageArea.Height Then
+                                ForePercent = (imageArea.Height / imgFore.Height)
                             Else
-                                ForePercent = (imgFore.Height / newValue.Height)
+                                ForePercent = (imgFore.Height / imageArea.Height)
                             End If
 
-                            ForePercent = (newValue.Height / imgFore.Height)
+                            ForePercent = (imageArea.Height / imgFore.Height)
                             ForeX = (imgFore.Width * ForePercent)
-                            NewForeX = newValue.Width - ForeX
-                            ForeY = newValue.Height
+                            NewForeX = imageArea.Width - ForeX
+                            ForeY = imageArea.Height
 
                         Else
                             If imgFore.Width > 266 Then
-                                ForePercent = (newValue.Width / imgFore.Width)
+                                ForePercent = (imageArea.Width / imgFore.Width)
                             Else
-                                ForePercent = (newValue.Width / imgFore.Width)
+                                ForePercent = (imageArea.Width / imgFore.Width)
                             End If
 
                             ForeY = (ForePercent * imgFore.Height)
-                            NewForeY = newValue.Height - ForeY
+                            NewForeY = imageArea.Height - ForeY
 
                         End If
                         If chkStretch.Checked = False Then
-                            Dim rct As Rectangle = New Rectangle((newValue.X + NewForeX / 2), newValue.Y + NewForeY / 2, newValue.Width - NewForeX, newValue.Height - NewForeY)
+                            Dim rct As Rectangle = New Rectangle((imageArea.X + NewForeX / 2), imageArea.Y + NewForeY / 2, imageArea.Width - NewForeX, imageArea.Height - NewForeY)
                             mygraph.DrawImage(imgFore, rct)
                         Else
-                            mygraph.DrawImage(imgFore, newValue)
+                            mygraph.DrawImage(imgFore, imageArea)
                         End If
 
                     End If
@@ -343,17 +342,16 @@ Partial Public Class UC_CreateNewIconAdvanced
                         Dim MyFont As Font = txtFont.Tag
 
                         If Val(txtAngle.Text) = 0 And cbFlip.SelectedIndex = 0 Then
-                            mygraph.DrawString(txtText.Text, MyFont, New SolidBrush(txtColor.Color), New Rectangle(rect2.X, rect2.Y, rect2.Width, rect2.Height), m_StringFormat)
+                            mygraph.DrawString(txtText.Text, MyFont, New SolidBrush(txtColor.Color), New Rectangle(rect.X, rect.Y, rect.Width, rect.Height), m_StringFormat)
                         Else
-                            Dim myText As Bitmap = New Bitmap(rect2.Width, rect2.Height)
+                            Dim myText As Bitmap = New Bitmap(rect.Width, rect.Height)
                             Dim g As Graphics = Graphics.FromImage(myText)
-                            Dim m_StringFormat2 As StringFormat = New StringFormat()
-                            g.DrawString(txtText.Text, MyFont, New SolidBrush(txtColor.Color), New Rectangle(0, 0, rect2.Width, rect2.Height), m_StringFormat)
+                            g.DrawString(txtText.Text, MyFont, New SolidBrush(txtColor.Color), New Rectangle(0, 0, rect.Width, rect.Height), m_StringFormat)
                             g.Dispose()
 
                             Dim rText As Image = RotatedImage(myText)
 
-                            mygraph.DrawImage(rText, rect2)
+                            mygraph.DrawImage(rText, rect)
                         End If
                     End If
 
@@ -418,10 +416,10 @@ Partial Public Class UC_CreateNewIconAdvanced
         draw.AddString(txtText.Text, New FontFamily(CType(txtFont.Tag, Font).Name), CType(txtFont.Tag, Font).Style, CSng(txtSize.Text), New Point(0, 0), StringFormat.GenericDefault)
 
         Dim rotation As New Matrix()
-        ' _lastTick keeps adding the angle, so each call rotates further than the one before,
+        ' _rotationAngle keeps adding the angle, so each call rotates further than the one before,
         ' always about the fixed point 150,150.
-        _lastTick += txtAngle.Text
-        rotation.RotateAt(_lastTick, New PointF(150, 150))
+        _rotationAngle += txtAngle.Text
+        rotation.RotateAt(_rotationAngle, New PointF(150, 150))
         draw.Transform(rotation)
         With gr
             .FillPath(Brushes.Black, draw)
@@ -456,7 +454,7 @@ Partial Public Class UC_CreateNewIconAdvanced
 
     End Sub
 
-    Private Sub OnFontChanged(sender As Object, e As EventArgs)
+    Private Sub OnTextFontChanged(sender As Object, e As EventArgs)
         Try
             ' The size box mirrors the chosen font's size. If the Tag holds no Font, the cast
             ' throws and the refresh is skipped.
