@@ -21,7 +21,7 @@ Public Class UC_ListView
 
     Sub New()
         lvFolders.SmallImageList = New ImageList
-        lvFolders.SmallImageList.Images.Add(AppResources.Resources2.Folder_16px)
+        lvFolders.SmallImageList.Images.Add(AppResources.Resources.Folder_16px)
         lvFolders.View = View.List
         lvFolders.MultiSelect = False
         lvFolders.Dock = DockStyle.Fill

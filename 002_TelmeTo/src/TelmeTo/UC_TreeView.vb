@@ -21,10 +21,10 @@ Public Class UC_TreeView
 
     Sub New()
         Dim _Images As New ImageList
-        _Images.Images.Add(AppResources.Resources2.Desktop_16px)
-        _Images.Images.Add(AppResources.Resources2.Workstation_16px)
-        _Images.Images.Add(AppResources.Resources2.SSD_16px)
-        _Images.Images.Add(AppResources.Resources2.Folder_16px)
+        _Images.Images.Add(AppResources.Resources.Desktop_16px)
+        _Images.Images.Add(AppResources.Resources.Workstation_16px)
+        _Images.Images.Add(AppResources.Resources.SSD_16px)
+        _Images.Images.Add(AppResources.Resources.Folder_16px)
         tvFolders.ImageList = _Images
         tvFolders.Dock = DockStyle.Fill
         tvFolders.ContextMenuStrip = New ContextMenuStrip

@@ -12,7 +12,7 @@ Public Class frmMainForm
 
     Sub New()
         Text = "TelmeTo"
-        Icon = AppResources.Resources2.Icon
+        Icon = AppResources.Resources.Icon
         ClientSize = New System.Drawing.Size(320, 520)
         ucBrowser.Dock = DockStyle.Fill
         lblPath.Dock = DockStyle.Bottom
