@@ -2,7 +2,7 @@
 # Builds every project, then runs the tests under Mono on a virtual display.
 set -u
 cd "$(dirname "$0")"
-dotnet build -nologo -v q 003_TelvaLin/example/Example.vbproj || exit 1
+dotnet build -nologo -v q TelvaLin/example/Example.vbproj || exit 1
 dotnet build -nologo -v q tests/Tests.vbproj || exit 1
 export MONO_IOMAP=all
 xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Tests.dll -parallel none -noshadow "$@" | tee tests/bin/results.txt
